@@ -24,7 +24,7 @@ Partial Class frm_main
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frm_main))
         Me.lblHeader = New System.Windows.Forms.Label()
-        Me.lblModifiled = New System.Windows.Forms.Label()
+        Me.lblModified = New System.Windows.Forms.Label()
         Me.lblDataChunk = New System.Windows.Forms.Label()
         Me.lblLang = New System.Windows.Forms.Label()
         Me.lblVersion = New System.Windows.Forms.Label()
@@ -50,7 +50,7 @@ Partial Class frm_main
         Me.txtVersion = New System.Windows.Forms.TextBox()
         Me.txtCID = New System.Windows.Forms.TextBox()
         Me.txtModelID = New System.Windows.Forms.TextBox()
-        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lblAbout = New System.Windows.Forms.Label()
         Me.cmbUILang = New System.Windows.Forms.ComboBox()
         Me.lblUILang = New System.Windows.Forms.Label()
         Me.pbPDA = New System.Windows.Forms.PictureBox()
@@ -70,16 +70,16 @@ Partial Class frm_main
         Me.lblHeader.Tag = "Вас приветствует мастер обновления ROM для HTC Kovsky"
         Me.lblHeader.Text = "Welcome to the advanced ROM Update Utility for the HTC Kovsky"
         '
-        'lblModifiled
+        'lblModified
         '
-        Me.lblModifiled.AutoSize = True
-        Me.lblModifiled.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.lblModifiled.Location = New System.Drawing.Point(7, 14)
-        Me.lblModifiled.Name = "lblModifiled"
-        Me.lblModifiled.Size = New System.Drawing.Size(47, 13)
-        Me.lblModifiled.TabIndex = 60
-        Me.lblModifiled.Tag = "Изменён"
-        Me.lblModifiled.Text = "Modified"
+        Me.lblModified.AutoSize = True
+        Me.lblModified.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.lblModified.Location = New System.Drawing.Point(7, 14)
+        Me.lblModified.Name = "lblModified"
+        Me.lblModified.Size = New System.Drawing.Size(47, 13)
+        Me.lblModified.TabIndex = 60
+        Me.lblModified.Tag = "Изменён"
+        Me.lblModified.Text = "Modified"
         '
         'lblDataChunk
         '
@@ -258,7 +258,7 @@ Partial Class frm_main
         '
         'gbNbh
         '
-        Me.gbNbh.Controls.Add(Me.lblModifiled)
+        Me.gbNbh.Controls.Add(Me.lblModified)
         Me.gbNbh.Controls.Add(Me.txtModified)
         Me.gbNbh.Controls.Add(Me.lvNbh)
         Me.gbNbh.Controls.Add(Me.txtDataChunk)
@@ -355,15 +355,15 @@ Partial Class frm_main
         Me.txtModelID.Size = New System.Drawing.Size(104, 20)
         Me.txtModelID.TabIndex = 48
         '
-        'Label2
+        'lblAbout
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.ForeColor = System.Drawing.SystemColors.ControlDarkDark
-        Me.Label2.Location = New System.Drawing.Point(18, 381)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(331, 13)
-        Me.Label2.TabIndex = 7
-        Me.Label2.Text = "V 1.0.5 by Pelrarix Team  (Feb 2011)  Special thanks to Belranix"
+        Me.lblAbout.AutoSize = True
+        Me.lblAbout.ForeColor = System.Drawing.SystemColors.ControlDarkDark
+        Me.lblAbout.Location = New System.Drawing.Point(18, 381)
+        Me.lblAbout.Name = "lblAbout"
+        Me.lblAbout.Size = New System.Drawing.Size(331, 13)
+        Me.lblAbout.TabIndex = 7
+        Me.lblAbout.Text = "V 1.0.5 by Pelrarix Team  (Feb 2011)  Special thanks to Belranix"
         '
         'cmbUILang
         '
@@ -403,7 +403,7 @@ Partial Class frm_main
         Me.Controls.Add(Me.lblUILang)
         Me.Controls.Add(Me.rbSSPL)
         Me.Controls.Add(Me.cmbUILang)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.lblAbout)
         Me.Controls.Add(Me.gbNbh)
         Me.Controls.Add(Me.lblFile)
         Me.Controls.Add(Me.cmbFile)
@@ -448,11 +448,11 @@ Partial Class frm_main
     Private WithEvents clnCode As System.Windows.Forms.ColumnHeader
     Private WithEvents clnSection As System.Windows.Forms.ColumnHeader
     Private WithEvents lblFile As System.Windows.Forms.Label
-    Private WithEvents Label2 As System.Windows.Forms.Label
+    Private WithEvents lblAbout As System.Windows.Forms.Label
     Private WithEvents cmbUILang As System.Windows.Forms.ComboBox
     Private WithEvents lblUILang As System.Windows.Forms.Label
     Private WithEvents lblHeader As System.Windows.Forms.Label
-    Private WithEvents lblModifiled As System.Windows.Forms.Label
+    Private WithEvents lblModified As System.Windows.Forms.Label
     Private WithEvents lblDataChunk As System.Windows.Forms.Label
     Private WithEvents lblLang As System.Windows.Forms.Label
     Private WithEvents lblVersion As System.Windows.Forms.Label

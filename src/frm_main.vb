@@ -77,7 +77,7 @@ Friend Class frm_main
         engRbTask29 = rbTask29.Text
         engChkRestart = chkRestart.Text
         engLblSelectFile = lblFile.Text
-        engLblModified = lblModifiled.Text
+        engLblModified = lblModified.Text
         engLblModelID = lblModelID.Text
         engLblVersion = lblVersion.Text
         engLblLang = lblLang.Text
@@ -97,7 +97,7 @@ Friend Class frm_main
         rusRbTask29 = rbTask29.Tag
         rusChkRestart = chkRestart.Tag
         rusLblSelectFile = lblFile.Tag
-        rusLblModified = lblModifiled.Tag
+        rusLblModified = lblModified.Tag
         rusLblModelID = lblModelID.Tag
         rusLblVersion = lblVersion.Tag
         rusLblLang = lblLang.Tag
@@ -126,7 +126,7 @@ Friend Class frm_main
             rbTask29.Text = engRbTask29
             chkRestart.Text = engChkRestart
             lblFile.Text = engLblSelectFile
-            lblModifiled.Text = engLblModified
+            lblModified.Text = engLblModified
             lblModelID.Text = engLblModelID
             lblVersion.Text = engLblVersion
             lblLang.Text = engLblLang
@@ -147,7 +147,7 @@ Friend Class frm_main
             rbTask29.Text = rusRbTask29
             chkRestart.Text = rusChkRestart
             lblFile.Text = rusLblSelectFile
-            lblModifiled.Text = rusLblModified
+            lblModified.Text = rusLblModified
             lblModelID.Text = rusLblModelID
             lblVersion.Text = rusLblVersion
             lblLang.Text = rusLblLang
