@@ -236,13 +236,10 @@ Friend Class frm_main
         ' Get selected file name
         Dim selectedNbhFile As String = IO.Path.Combine(currPath, cmbFile.SelectedItem)
         Dim nbhFile As NBHRomClass
-        Dim fileTimeDate As Date
         Try
-            ' Get last write time
-            fileTimeDate = IO.File.GetLastWriteTime(selectedNbhFile)
-            ' This date is set before parsing, and the catch block does not clear it. A file that
-            ' fails to parse still shows its modified date.
-            txtModified.Text = fileTimeDate.ToShortDateString
+            ' Get last write time. This date is set before parsing, and the catch block does not
+            ' clear it. A file that fails to parse still shows its modified date.
+            txtModified.Text = IO.File.GetLastWriteTime(selectedNbhFile).ToShortDateString
 
             ' Parse the selected NBH file
             nbhFile = NBHRomClass.Read(selectedNbhFile)
@@ -251,21 +248,17 @@ Friend Class frm_main
             txtVersion.Text = nbhFile.Version
             txtLang.Text = nbhFile.LangID
             ' Integer division truncates: 65536 gives "64 Kb", and 1500 gives "1 Kb".
-            txtDataChunk.Text = CStr(nbhFile.chunkDataDefault \ 1024) & " Kb"
+            txtDataChunk.Text = (nbhFile.chunkDataDefault \ 1024) & " Kb"
 
             lvNbh.Items.Clear()
             Dim newItem As ListViewItem
-            Dim skey As String, stext As String
             For sections As Integer = 0 To nbhFile.SectionTypes.Length - 1
                 ' A zero section type ends the list, so no entries after the first zero are shown.
                 If nbhFile.SectionType(sections) = 0 Then Exit For
 
                 ' The code is padded to four hex digits: 0x400 shows as "0x0400".
-                skey = String.Format("0x{0:X4}", nbhFile.SectionType(sections))
-                stext = nbhFile.SectionTypeText(sections)
-
-                newItem = New ListViewItem(skey)
-                newItem.SubItems.Add(stext)
+                newItem = New ListViewItem(String.Format("0x{0:X4}", nbhFile.SectionType(sections)))
+                newItem.SubItems.Add(nbhFile.SectionTypeText(sections))
                 lvNbh.Items.Add(newItem)
             Next
 
@@ -324,8 +317,7 @@ Friend Class frm_main
 
         ' Check if user selected no file
         If ruuAction < 4 And cmbFile.Items.Count = 0 Then
-            Dim errMsg As String = selFilePrompt
-            MessageBox.Show(errMsg, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(selFilePrompt, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ruuAction = 0
             Exit Sub
         End If
